@@ -212,4 +212,30 @@ Module mAssignment
         Return bAns
     End Function
 
+    ''' <summary>
+    ''' The search history file, one address a line: start and end of the newest search first.
+    ''' </summary>
+    Private Const sHistoryFile As String = "IPAddresses.txt"
+
+    ''' <summary>
+    ''' Returns the six history entries. Lines the file lacks, or a missing file, give empty strings.
+    ''' </summary>
+    Public Function ReadFile() As String()
+        Dim sHistory(5) As String
+        Dim sLines() As String = Split(Replace(GetFileContents(sHistoryFile) & "", vbCr, ""), vbLf)
+        Dim iCounter As Integer
+
+        For iCounter = 0 To 5
+            If iCounter <= UBound(sLines) Then sHistory(iCounter) = sLines(iCounter) Else sHistory(iCounter) = ""
+        Next iCounter
+        Return sHistory
+    End Function
+
+    ''' <summary>
+    ''' Writes the history entries back, one a line.
+    ''' </summary>
+    Public Sub WriteFile(ByVal sHistory() As String)
+        SaveTextToFile(Join(sHistory, vbNewLine), sHistoryFile)
+    End Sub
+
 End Module
