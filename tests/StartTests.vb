@@ -1,0 +1,74 @@
+''' <summary>
+''' Job 1 (start) with the search history that Load reads, and jobs 7 and 8 that use it.
+''' </summary>
+Public Class StartTests
+    Const HISTORY As String = "10.0.0.1" & vbCrLf & "10.0.0.9" & vbCrLf & "10.0.1.1" & vbCrLf & "10.0.1.9" & vbCrLf & "10.0.2.1" & vbCrLf & "10.0.2.9"
+
+    <Fact>
+    Public Sub Start_OpensMainWindowWithHistoryInTheLabels()
+        Dim program As New ProgramRun(HISTORY)
+        Try
+            Assert.Equal("Serial Grabber", program.Read(Function() program.Form.Text))
+            Assert.Equal({"10.0.0.1  -->  10.0.0.9", "10.0.1.1  -->  10.0.1.9", "10.0.2.1  -->  10.0.2.9"},
+                         program.Read(Function() {program.Form.lbl1.Text, program.Form.lbl2.Text, program.Form.lbl3.Text}))
+        Finally
+            program.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Start_WithoutHistoryFile_GivesEmptyPairs()
+        Dim program As New ProgramRun()
+        Try
+            Assert.Equal("  -->  ", program.Read(Function() program.Form.lbl1.Text))
+            program.Run(Sub() program.Form.rad1.Checked = True)
+            Assert.Equal("", program.Read(Function() program.Form.txt1st.Text & program.Form.txt8th.Text))
+        Finally
+            program.Close()
+        End Try
+    End Sub
+    <Fact>
+    Public Sub ExitButton_WritesTheNewRangeFirstAndMovesTheOlderPairsDown()
+        Dim program As New ProgramRun(HISTORY)
+        Try
+            program.Run(Sub()
+                            program.Form.txt1st.Text = "127" : program.Form.txt2nd.Text = "0" : program.Form.txt3rd.Text = "0" : program.Form.txt4th.Text = "1"
+                            program.Form.txt5th.Text = "127" : program.Form.txt6th.Text = "0" : program.Form.txt7th.Text = "0" : program.Form.txt8th.Text = "2"
+                            program.Form.getPinger()
+                            program.Form.btnExit.PerformClick()
+                        End Sub)
+        Finally
+            program.Close()
+        End Try
+        Assert.True(program.Form.IsDisposed)
+        Assert.Equal({"127.0.0.1", "127.0.0.2", "10.0.0.1", "10.0.0.9", "10.0.1.1", "10.0.1.9"},
+                     IO.File.ReadAllLines(IO.Path.Combine(program.Folder, "IPAddresses.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub FileExit_ClosesWithoutWritingTheHistory()
+        Dim program As New ProgramRun()
+        Try
+            program.Run(Sub() program.Form.ExitToolStripMenuItem.PerformClick())
+        Finally
+            program.Close()
+        End Try
+        Assert.True(program.Form.IsDisposed)
+        Assert.False(IO.File.Exists(IO.Path.Combine(program.Folder, "IPAddresses.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub PreviousSearch_FillsTheEightBoxesWithItsPair()
+        Dim program As New ProgramRun(HISTORY)
+        Try
+            Dim radios() As RadioButton = {program.Form.rad1, program.Form.rad2, program.Form.rad3}
+            For i As Integer = 0 To 2
+                program.Run(Sub() radios(i).Checked = True)
+                Assert.Equal("10.0." & i & ".1 10.0." & i & ".9", program.Read(Function() String.Join(".", {program.Form.txt1st.Text, program.Form.txt2nd.Text, program.Form.txt3rd.Text, program.Form.txt4th.Text}) & " " &
+                                                                                 String.Join(".", {program.Form.txt5th.Text, program.Form.txt6th.Text, program.Form.txt7th.Text, program.Form.txt8th.Text})))
+            Next
+        Finally
+            program.Close()
+        End Try
+    End Sub
+End Class
