@@ -2,14 +2,14 @@
 ''' Job 1 (start) with the search history that Load reads, and jobs 7 and 8 that use it.
 ''' </summary>
 Public Class StartTests
-    Const HISTORY As String = "10.0.0.1" & vbCrLf & "10.0.0.9" & vbCrLf & "10.0.1.1" & vbCrLf & "10.0.1.9" & vbCrLf & "10.0.2.1" & vbCrLf & "10.0.2.9"
+    Const HISTORY As String = "127.0.10.1" & vbCrLf & "127.0.10.9" & vbCrLf & "127.0.11.1" & vbCrLf & "127.0.11.9" & vbCrLf & "127.0.12.1" & vbCrLf & "127.0.12.9"
 
     <Fact>
     Public Sub Start_OpensMainWindowWithHistoryInTheLabels()
         Dim program As New ProgramRun(HISTORY)
         Try
             Assert.Equal("Serial Grabber", program.Read(Function() program.Form.Text))
-            Assert.Equal({"10.0.0.1  -->  10.0.0.9", "10.0.1.1  -->  10.0.1.9", "10.0.2.1  -->  10.0.2.9"},
+            Assert.Equal({"127.0.10.1  -->  127.0.10.9", "127.0.11.1  -->  127.0.11.9", "127.0.12.1  -->  127.0.12.9"},
                          program.Read(Function() {program.Form.lbl1.Text, program.Form.lbl2.Text, program.Form.lbl3.Text}))
         Finally
             program.Close()
@@ -41,7 +41,7 @@ Public Class StartTests
             program.Close()
         End Try
         Assert.True(program.Form.IsDisposed)
-        Assert.Equal({"127.0.0.1", "127.0.0.2", "10.0.0.1", "10.0.0.9", "10.0.1.1", "10.0.1.9"},
+        Assert.Equal({"127.0.0.1", "127.0.0.2", "127.0.10.1", "127.0.10.9", "127.0.11.1", "127.0.11.9"},
                      IO.File.ReadAllLines(IO.Path.Combine(program.Folder, "IPAddresses.txt")))
     End Sub
 
@@ -64,7 +64,7 @@ Public Class StartTests
             Dim radios() As RadioButton = {program.Form.rad1, program.Form.rad2, program.Form.rad3}
             For i As Integer = 0 To 2
                 program.Run(Sub() radios(i).Checked = True)
-                Assert.Equal("10.0." & i & ".1 10.0." & i & ".9", program.Read(Function() String.Join(".", {program.Form.txt1st.Text, program.Form.txt2nd.Text, program.Form.txt3rd.Text, program.Form.txt4th.Text}) & " " &
+                Assert.Equal("127.0.1" & i & ".1 127.0.1" & i & ".9", program.Read(Function() String.Join(".", {program.Form.txt1st.Text, program.Form.txt2nd.Text, program.Form.txt3rd.Text, program.Form.txt4th.Text}) & " " &
                                                                                  String.Join(".", {program.Form.txt5th.Text, program.Form.txt6th.Text, program.Form.txt7th.Text, program.Form.txt8th.Text})))
             Next
         Finally
