@@ -74,19 +74,26 @@ Friend Class ProgramRun
     End Function
 
     ''' <summary>
-    ''' Enters the range in the eight boxes, clicks Start Scanning, then runs whileRunning (if any) on
-    ''' the window's thread during the scan. Answers the save dialog the scan opens with answer
-    ''' (Nothing: no dialog may open) and returns the log box text at the scan's end.
+    ''' Types the start and end addresses into the eight octet boxes, as a user does.
     ''' </summary>
-    Public Function Scan(ByVal sFrom As String, ByVal sTo As String, Optional ByVal answer As Action(Of Form) = Nothing, Optional ByVal whileRunning As Action = Nothing) As String
+    Public Sub EnterRange(ByVal sFrom As String, ByVal sTo As String)
         Dim sOctets() As String = (sFrom & "." & sTo).Split("."c)
         Run(Sub()
                 Dim boxes() As TextBox = {Form.txt1st, Form.txt2nd, Form.txt3rd, Form.txt4th, Form.txt5th, Form.txt6th, Form.txt7th, Form.txt8th}
                 For i As Integer = 0 To 7
                     boxes(i).Text = sOctets(i)
                 Next
-                Form.txtLog.Text = ""
             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Enters the range in the eight boxes, clicks Start Scanning, then runs whileRunning (if any) on
+    ''' the window's thread during the scan. Answers the save dialog the scan opens with answer
+    ''' (Nothing: none is answered) and returns the log box text at the scan's end.
+    ''' </summary>
+    Public Function Scan(ByVal sFrom As String, ByVal sTo As String, Optional ByVal answer As Action(Of Form) = Nothing, Optional ByVal whileRunning As Action = Nothing) As String
+        EnterRange(sFrom, sTo)
+        Run(Sub() Form.txtLog.Text = "")
         Form.BeginInvoke(Sub() Form.btnGetXML.PerformClick())
         If whileRunning IsNot Nothing Then Form.BeginInvoke(whileRunning)
         If answer IsNot Nothing Then answer(WaitForDialog())

@@ -83,10 +83,7 @@ Public Class ScanTests
     <Fact>
     Public Sub BadRange_MarksTheBoxesAndPingsNothing()
         Try
-            m_Program.Run(Sub()
-                              m_Program.Form.txt1st.Text = "127" : m_Program.Form.txt2nd.Text = "a" : m_Program.Form.txt3rd.Text = "0" : m_Program.Form.txt4th.Text = "1"
-                              m_Program.Form.txt5th.Text = "127" : m_Program.Form.txt6th.Text = "0" : m_Program.Form.txt7th.Text = "" : m_Program.Form.txt8th.Text = "3"
-                          End Sub)
+            m_Program.EnterRange("127.a.0.1", "127.0..3")
             ProgramRun.Answer(m_Program.OpensDialog(Sub() m_Program.Form.btnGetXML.PerformClick()))
             ProgramRun.WaitFor(Function() m_Program.Read(Function() m_Program.Form.txtLog.Text = "Invalid IP Address Range"))
             Threading.Thread.Sleep(2500)

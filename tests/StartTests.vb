@@ -31,9 +31,8 @@ Public Class StartTests
     Public Sub ExitButton_WritesTheNewRangeFirstAndMovesTheOlderPairsDown()
         Dim program As New ProgramRun(HISTORY)
         Try
+            program.EnterRange("127.0.0.1", "127.0.0.2")
             program.Run(Sub()
-                            program.Form.txt1st.Text = "127" : program.Form.txt2nd.Text = "0" : program.Form.txt3rd.Text = "0" : program.Form.txt4th.Text = "1"
-                            program.Form.txt5th.Text = "127" : program.Form.txt6th.Text = "0" : program.Form.txt7th.Text = "0" : program.Form.txt8th.Text = "2"
                             program.Form.getPinger()
                             program.Form.btnExit.PerformClick()
                         End Sub)
