@@ -149,6 +149,7 @@ Public Class frmIPPhonePing
         Dim iTotal As Integer
         Dim iRecordCount As Integer
         Dim sReturn(3) As String
+        Dim sHeader(3) As String                                                                            'The four slots of the last phone row, for its header cells and row
         Dim sCDPURL As String               'For XML Info.  This string is the URL for the web page containing device information and host phone model number etc.
         Dim sSwitchportURL As String        'For XML, Extension/CDP Info.  This string is the URL for the web page containing the switch info which phone is connected to.
         Dim sFileName As String
@@ -171,6 +172,7 @@ Public Class frmIPPhonePing
                 g_sXMLText = g_sGetXMLFile(sCDPURL)                                                     'Returns the HTML document from above URL which contains device information.
                 g_sPortXMLText = g_sGetXMLFile(sSwitchportURL)                                          'Returns the HTML document from above URL which contains switchport information.
                 sReturn = DisplayValues()                                                               'Send to function the document to be read
+                If sReturn(0) <> "" Then sHeader = sReturn                                              'Keep the header of a phone row, whichever address is read last
                 sBuild = sBuild & sReturn(0) & vbNewLine
                 sFormattedString = sFormattedString & sReturn(1) & vbNewLine
                 ' This counts every address in asReturn, including those that only produced error
@@ -189,14 +191,14 @@ Public Class frmIPPhonePing
         Next i
         sPageText = g_sHTMLHeader("Cisco IP Phone Serial Grabber") & vbNewLine
         sPageText &= "<TABLE BORDER>" & vbNewLine
-        ' Header cells come from the last address read, so they follow the checkbox settings at
-        ' that moment. If that address gave no data row, the header is empty.
-        sPageText &= sReturn(2)
+        ' Header cells come from the last phone row read, so they follow the checkbox settings at
+        ' that moment. Addresses that gave no data row leave it as it was.
+        sPageText &= sHeader(2)
         sPageText &= sBuild & vbNewLine
         sPageText &= vbNewLine & "<TABLE BORDER>Grand Total: " & iTotal & "</TABLE>" & vbNewLine                                               'Total of Each Line
         sPageText &= "</TABLE>" & vbNewLine
         sPageText &= g_sHTMLFooter() & vbNewLine
-        sCSVText = sReturn(3)
+        sCSVText = sHeader(3)
         sCSVText &= vbNewLine & sFormattedString & vbNewLine                          'CVS string, to add the rest of the data to the grid.
         sFileName = "SerialGrabber"
 

@@ -31,6 +31,20 @@ Public Class ScanTests
         End Try
     End Sub
     <Fact>
+    Public Sub Scan_LastAddressReadWithoutPhone_KeepsTheHeaderRow()
+        Try
+            ProgramRun.Answer(m_Program.OpensDialog(Sub()
+                                                        m_Program.Form.asReturn.AddRange({"127.0.0.2", "127.0.0.5"})
+                                                        m_Program.Form.getInfo()
+                                                    End Sub))
+            Assert.StartsWith("IP Address,Phone DN,Serial No,MAC Address,Model No," & vbNewLine & "127.0.0.2,4001,", m_Program.Form.sCSVText)
+            Assert.Contains("<td><B>IP Address</B></td><td><B>Phone DN</B></td><td><B>Serial No</B></td><td><B>MAC Address</B></td><td><B>Model No</B></td><TR><td>127.0.0.2</td>", m_Program.Form.sPageText)
+        Finally
+            m_Program.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Scan_RangeCrossingTheLastOctet_PingsEveryAddress()
         Try
             m_Program.Scan("127.0.0.254", "127.0.1.1", Sub(dialog) ProgramRun.Answer(dialog))
