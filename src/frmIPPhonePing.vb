@@ -134,6 +134,9 @@ Public Class frmIPPhonePing
             sPreviousSearches(2) = sPreviousSearches(0)
             sPreviousSearches(1) = iB1 & "." & iB2 & "." & iB3 & "." & iB4
             sPreviousSearches(0) = iA1 & "." & iA2 & "." & iA3 & "." & iA4
+            lbl1.Text = sPreviousSearches(0) & "  -->  " & sPreviousSearches(1)                                 'Show the new history on the radio buttons.
+            lbl2.Text = sPreviousSearches(2) & "  -->  " & sPreviousSearches(3)
+            lbl3.Text = sPreviousSearches(4) & "  -->  " & sPreviousSearches(5)
         End If
     End Sub
 
@@ -590,9 +593,8 @@ Public Class frmIPPhonePing
         'frmIPPhonePing_Load    Called from form1   ReadFile    This function opens the file 'IPAddresses.txt' populates the search history.
 
         sPreviousSearches = CType(ReadFile(), String())                                 'Reads previous search history from file.
-        ' ReadFile must return at least six entries, indices 0 to 5. These labels are set only
-        ' here, while the radio handlers read sPreviousSearches as it is now. After a scan in the
-        ' same session, a radio button therefore fills in a range different from its label.
+        ' ReadFile must return at least six entries, indices 0 to 5. getPinger sets these labels
+        ' again after each new range, so a radio button fills in the range its label shows.
         lbl1.Text = sPreviousSearches(0) & "  -->  " & sPreviousSearches(1)             'Add range to radio button.
         lbl2.Text = sPreviousSearches(2) & "  -->  " & sPreviousSearches(3)             'Add range to radio button.
         lbl3.Text = sPreviousSearches(4) & "  -->  " & sPreviousSearches(5)             'Add range to radio button.

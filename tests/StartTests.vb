@@ -45,6 +45,23 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub Scan_ShowsTheNewRangeOnTheFirstRadioButton()
+        Dim program As New ProgramRun(HISTORY)
+        Try
+            program.Scan("127.0.0.5", "127.0.0.6", Sub(dialog) ProgramRun.Answer(dialog))
+            program.Run(Sub()
+                            program.Form.rad2.Checked = True
+                            program.Form.rad1.Checked = True
+                        End Sub)
+            Assert.Equal({"127.0.0.5  -->  127.0.0.6", "127.0.0.5  -->  127.0.0.6"}, program.Read(Function() {program.Form.lbl1.Text,
+                String.Join(".", {program.Form.txt1st.Text, program.Form.txt2nd.Text, program.Form.txt3rd.Text, program.Form.txt4th.Text}) & "  -->  " &
+                String.Join(".", {program.Form.txt5th.Text, program.Form.txt6th.Text, program.Form.txt7th.Text, program.Form.txt8th.Text})}))
+        Finally
+            program.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FileExit_ClosesWithoutWritingTheHistory()
         Dim program As New ProgramRun()
         Try
