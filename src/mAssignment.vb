@@ -14,7 +14,7 @@ Module mAssignment
         ' Entries omit "<" so the same entry builds both the open and the close tag. Each must
         ' match a Case below.
         Dim sTagList() As String = New String() {"macaddress>", "hostname>", "phonedn>", "apploadid>", "bootloadid>", "serialnumber>", "modelnumber>"}
-        Dim lNextIndex, lEndIndex, lStartIndex, lTextLength, lItemIndex, x As Integer
+        Dim lNextIndex, lEndIndex, lStartIndex, lTextLength, lItemIndex, x, lRecordEnd As Integer
         Dim sTag, sEndFullTag, sStartFullTag, sText As String
         Dim sAssignmentList As New ArrayList
         ' A structure is a value type, so each Insert stores a boxed copy and reuse across records
@@ -24,13 +24,13 @@ Module mAssignment
         Try
             While Not sXMLText.IndexOf(sStartTag, lNextIndex) = -1
                 x = 0
+                lRecordEnd = sXMLText.IndexOf(sEndTag, lNextIndex + 1)
 
                 For Each sTag In sTagList
                     sStartFullTag = "<" & sTagList(x)
                     sEndFullTag = "</" & sTagList(x)
-                    ' The search is not bounded by sEndTag, so a tag missing from this record is
-                    ' taken from a later one. A tag missing from the rest of the text gives -1,
-                    ' which makes the next IndexOf throw.
+                    ' A tag missing from the rest of the text gives -1, which makes the next
+                    ' IndexOf throw.
                     lStartIndex = sXMLText.IndexOf(sStartFullTag, lNextIndex)
                     lEndIndex = sXMLText.IndexOf(sEndFullTag, lStartIndex)
                     ' "<hostname>ab</hostname>" at 0 gives end 12 and length 12 - 0 - 10 = 2,
@@ -38,6 +38,9 @@ Module mAssignment
                     lTextLength = (lEndIndex - lStartIndex) - sStartFullTag.Length
                     sXMLReturn.sErrorMessage = ""
                     sText = sXMLText.Substring(lStartIndex + (sStartFullTag.Length), lTextLength)
+                    ' A tag found only past this record's end tag belongs to a later record, so this
+                    ' record's field is left empty.
+                    If lRecordEnd <> -1 And lStartIndex > lRecordEnd Then sText = ""
 
                     Select Case sStartFullTag
                         Case "<macaddress>" : sXMLReturn.sMACAddress = sText
@@ -62,6 +65,8 @@ Module mAssignment
 
                 ' Moves past this record's end tag so the next pass searches the following record.
                 lNextIndex = sXMLText.IndexOf(sEndTag, lNextIndex + 1)
+                ' A last record without its end tag ends the scan.
+                If lNextIndex = -1 Then Exit While
                 lNextIndex = lNextIndex + 1
             End While
         Catch ex As Exception
@@ -79,7 +84,7 @@ Module mAssignment
 
         ' The trailing ">" keeps "<port>" from matching "<portspeed>".
         Dim sTagList() As String = New String() {"deviceid>", "ipaddress>", "port>", "portspeed>"}
-        Dim lNextIndex, lEndIndex, lStartIndex, lTextLength, lItemIndex, x As Integer
+        Dim lNextIndex, lEndIndex, lStartIndex, lTextLength, lItemIndex, x, lRecordEnd As Integer
         Dim sTag, sEndFullTag, sStartFullTag, sText As String
         Dim sAssignmentList As New ArrayList
         Dim sXMLReturn As New structXMLPorts
@@ -87,6 +92,7 @@ Module mAssignment
         Try
             While Not sXMLText.IndexOf(sStartTag, lNextIndex) = -1
                 x = 0
+                lRecordEnd = sXMLText.IndexOf(sEndTag, lNextIndex + 1)
 
                 For Each sTag In sTagList
                     sStartFullTag = "<" & sTagList(x)
@@ -96,6 +102,7 @@ Module mAssignment
                     lTextLength = (lEndIndex - lStartIndex) - sStartFullTag.Length
                     sXMLReturn.sErrorMessage = ""
                     sText = sXMLText.Substring(lStartIndex + (sStartFullTag.Length), lTextLength)
+                    If lRecordEnd <> -1 And lStartIndex > lRecordEnd Then sText = ""
 
                     Select Case sStartFullTag
                         Case "<deviceid>" : sXMLReturn.sSwitchName = sText
@@ -116,6 +123,8 @@ Module mAssignment
 
 
                 lNextIndex = sXMLText.IndexOf(sEndTag, lNextIndex + 1)
+                ' A last record without its end tag ends the scan.
+                If lNextIndex = -1 Then Exit While
                 lNextIndex = lNextIndex + 1
             End While
         Catch ex As Exception

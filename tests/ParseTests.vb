@@ -25,4 +25,17 @@ Public Class ParseTests
         Assert.Empty(g_sStripPortXML(String.Format(PORT, 1).Replace("<portspeed>v1</portspeed>", ""), "<portinformation>", "</portinformation>"))
         Assert.Empty(g_sStripXML(Nothing, "<deviceinformation>", "</deviceinformation>"))
     End Sub
+
+    <Fact>
+    Public Sub StripXML_RecordLackingATagOrItsEndTag_KeepsEachRecordsOwnFields()
+        Dim devices As ArrayList = g_sStripXML(String.Format(DEVICE, 1).Replace("<serialnumber>s1</serialnumber>", "") & String.Format(DEVICE, 2), "<deviceinformation>", "</deviceinformation>")
+        Assert.Equal({"", "s2"}, devices.Cast(Of structXMLFile).Select(Function(d) d.sSerialNumber))
+        Dim ports As ArrayList = g_sStripPortXML(String.Format(PORT, 1).Replace("<portspeed>v1</portspeed>", "") & String.Format(PORT, 2), "<portinformation>", "</portinformation>")
+        Assert.Equal({"", "v2"}, ports.Cast(Of structXMLPorts).Select(Function(p) p.sSwitchSpeed))
+
+        Dim unclosedDevices As Threading.Tasks.Task(Of ArrayList) = Threading.Tasks.Task.Run(Function() g_sStripXML(String.Format(DEVICE, 1) & String.Format(DEVICE, 2).Replace("</deviceinformation>", ""), "<deviceinformation>", "</deviceinformation>"))
+        Dim unclosedPorts As Threading.Tasks.Task(Of ArrayList) = Threading.Tasks.Task.Run(Function() g_sStripPortXML(String.Format(PORT, 1) & String.Format(PORT, 2).Replace("</portinformation>", ""), "<portinformation>", "</portinformation>"))
+        Assert.True(unclosedDevices.Wait(5000) And unclosedPorts.Wait(5000))
+        Assert.Equal({2, 2}, {unclosedDevices.Result.Count, unclosedPorts.Result.Count})
+    End Sub
 End Class
