@@ -106,16 +106,16 @@ Public Class frmIPPhonePing
         sB4 = txt8th.Text                                                                                       'Assigns textbox data into variable
 
         ' On a single-line If, every colon-separated statement after Else belongs to the Else
-        ' branch, so a numeric box never touches bValidRange. Boxes turned red here go back to
+        ' branch, so a box holding 0 to 255 never touches bValidRange. Boxes turned red here go back to
         ' white only at the end of getInfo.
-        If IsNumeric(sA1) = True Then iA1 = CInt(sA1) Else txt1st.BackColor = Color.Red : bValidRange = False   'IsNumeric checks the text provided is able to be converted to a number.
-        If IsNumeric(sA2) = True Then iA2 = CInt(sA2) Else txt2nd.BackColor = Color.Red : bValidRange = False   'CInt Converts to required data type, stores data in variable.
-        If IsNumeric(sA3) = True Then iA3 = CInt(sA3) Else txt3rd.BackColor = Color.Red : bValidRange = False   'If Text is not numeric, colours the text box red, and sets bValidRange to false.
-        If IsNumeric(sA4) = True Then iA4 = CInt(sA4) Else txt4th.BackColor = Color.Red : bValidRange = False   ' As bValidRange = False the range entered is wrong and can not be used.
-        If IsNumeric(sB1) = True Then iB1 = CInt(sB1) Else txt5th.BackColor = Color.Red : bValidRange = False
-        If IsNumeric(sB2) = True Then iB2 = CInt(sB2) Else txt6th.BackColor = Color.Red : bValidRange = False
-        If IsNumeric(sB3) = True Then iB3 = CInt(sB3) Else txt7th.BackColor = Color.Red : bValidRange = False
-        If IsNumeric(sB4) = True Then iB4 = CInt(sB4) Else txt8th.BackColor = Color.Red : bValidRange = False
+        If IsNumeric(sA1) = True AndAlso CInt(sA1) >= 0 AndAlso CInt(sA1) <= 255 Then iA1 = CInt(sA1) Else txt1st.BackColor = Color.Red : bValidRange = False   'IsNumeric checks the text provided is able to be converted to a number.
+        If IsNumeric(sA2) = True AndAlso CInt(sA2) >= 0 AndAlso CInt(sA2) <= 255 Then iA2 = CInt(sA2) Else txt2nd.BackColor = Color.Red : bValidRange = False   'CInt Converts to required data type, stores data in variable.
+        If IsNumeric(sA3) = True AndAlso CInt(sA3) >= 0 AndAlso CInt(sA3) <= 255 Then iA3 = CInt(sA3) Else txt3rd.BackColor = Color.Red : bValidRange = False   'If Text is not a number from 0 to 255, colours the text box red, and sets bValidRange to false.
+        If IsNumeric(sA4) = True AndAlso CInt(sA4) >= 0 AndAlso CInt(sA4) <= 255 Then iA4 = CInt(sA4) Else txt4th.BackColor = Color.Red : bValidRange = False   ' As bValidRange = False the range entered is wrong and can not be used.
+        If IsNumeric(sB1) = True AndAlso CInt(sB1) >= 0 AndAlso CInt(sB1) <= 255 Then iB1 = CInt(sB1) Else txt5th.BackColor = Color.Red : bValidRange = False
+        If IsNumeric(sB2) = True AndAlso CInt(sB2) >= 0 AndAlso CInt(sB2) <= 255 Then iB2 = CInt(sB2) Else txt6th.BackColor = Color.Red : bValidRange = False
+        If IsNumeric(sB3) = True AndAlso CInt(sB3) >= 0 AndAlso CInt(sB3) <= 255 Then iB3 = CInt(sB3) Else txt7th.BackColor = Color.Red : bValidRange = False
+        If IsNumeric(sB4) = True AndAlso CInt(sB4) >= 0 AndAlso CInt(sB4) <= 255 Then iB4 = CInt(sB4) Else txt8th.BackColor = Color.Red : bValidRange = False
 
         If bValidRange = False Then
             'The range entered is invalid, inform the user.

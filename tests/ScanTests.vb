@@ -97,11 +97,11 @@ Public Class ScanTests
     <Fact>
     Public Sub BadRange_MarksTheBoxesAndPingsNothing()
         Try
-            m_Program.EnterRange("127.a.0.1", "127.0..3")
+            m_Program.EnterRange("127.a.0.1", "127.0..256")
             ProgramRun.Answer(m_Program.OpensDialog(Sub() m_Program.Form.btnGetXML.PerformClick()))
             ProgramRun.WaitFor(Function() m_Program.Read(Function() m_Program.Form.txtLog.Text = "Invalid IP Address Range"))
             Threading.Thread.Sleep(2500)
-            Assert.Equal({Drawing.Color.Red, Drawing.Color.Red}, m_Program.Read(Function() {m_Program.Form.txt2nd.BackColor, m_Program.Form.txt7th.BackColor}))
+            Assert.Equal({Drawing.Color.Red, Drawing.Color.Red, Drawing.Color.Red}, m_Program.Read(Function() {m_Program.Form.txt2nd.BackColor, m_Program.Form.txt7th.BackColor, m_Program.Form.txt8th.BackColor}))
             Assert.NotEqual(Drawing.Color.Red, m_Program.Read(Function() m_Program.Form.txt1st.BackColor))
             Assert.Empty(m_Program.Form.asReturn)
             Assert.Equal("Invalid IP Address Range", m_Program.Read(Function() m_Program.Form.txtLog.Text))
