@@ -139,24 +139,32 @@ Module mAssetScan
 
         vMonitor = GetMyKeys()
         c = vMonitor.length
+        sString = Nothing                                   'This computer's monitors only
 
         ' Stops at c - 2 to skip the trailing empty slot from GetMyKeys.
         For vLoop = 0 To c - 2
             sMonitorList = vMonitor(vLoop)
 
-            ' Bytes 95 to 107 are the 13-byte text field of the EDID descriptor at offset 90. Zero
+            ' The four 18-byte EDID descriptors start at 54, 72, 90 and 108. A display descriptor
+            ' starts with two zero bytes and holds its type at its fourth byte: &HFC for the model
+            ' name, &HFF for the serial, each in the 13-byte text field from its sixth byte. Zero
             ' bytes are dropped.
-            For a = 95 To 107
-                b = sMonitorList(a)
-                If b <> 0 Then
-                    sMonitorModel = sMonitorModel & Chr(b)
+            For d = 54 To 108 Step 18
+                If sMonitorList(d) = 0 And sMonitorList(d + 1) = 0 And sMonitorList(d + 3) = &HFC Then
+                    For a = d + 5 To d + 17
+                        b = sMonitorList(a)
+                        If b <> 0 Then
+                            sMonitorModel = sMonitorModel & Chr(b)
+                        End If
+                    Next
                 End If
-            Next
-            ' Bytes 112 to 125 lie in the EDID descriptor at offset 108.
-            For a = 112 To 125
-                b = sMonitorList(a)
-                If b <> 0 Then
-                    sMonitorSerial = sMonitorSerial & Chr(b)
+                If sMonitorList(d) = 0 And sMonitorList(d + 1) = 0 And sMonitorList(d + 3) = &HFF Then
+                    For a = d + 5 To d + 17
+                        b = sMonitorList(a)
+                        If b <> 0 Then
+                            sMonitorSerial = sMonitorSerial & Chr(b)
+                        End If
+                    Next
                 End If
             Next
             ' Model and serial accumulate across monitors, so the last pass holds all of them.
