@@ -67,6 +67,7 @@ Public Class frmIPPhonePing
             If bValidRange = False Then Exit Sub                                                                'In case of invalid entry into range, Exit sub.
             Call getInfo()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -156,6 +157,7 @@ Public Class frmIPPhonePing
         Dim sCDPURL As String               'For XML Info.  This string is the URL for the web page containing device information and host phone model number etc.
         Dim sSwitchportURL As String        'For XML, Extension/CDP Info.  This string is the URL for the web page containing the switch info which phone is connected to.
         Dim sFileName As String
+        Dim bStopBeforeReading As Boolean = bStop                                                           'Cancel Scan was clicked before reading began
 
         iRecordCount = 0
         ' This must be reset after PingHosts, which has been counting addresses in g_iCounter.
@@ -187,9 +189,10 @@ Public Class frmIPPhonePing
                 Exit For
             End If
 
-            ' bStop is not tested in this loop. A Cancel click during reading only skips the
-            ' automatic save and changes the final message.
+            ' A Cancel click during reading ends it here. One made while pinging leaves the
+            ' replying addresses to be read.
             System.Windows.Forms.Application.DoEvents()
+            If bStop = True And bStopBeforeReading = False Then Exit For
 
         Next i
         sPageText = g_sHTMLHeader("Cisco IP Phone Serial Grabber") & vbNewLine
@@ -294,8 +297,8 @@ Public Class frmIPPhonePing
                     sPhoneDN = m_st_XMLFile.sPhoneDN                                                'Reads structure Phone DN
                     sSerialNumber = m_st_XMLFile.sSerialNumber                                      'Reads structure serial number
                     sRecord = "Record " & g_iCounter & ":"                                          'Add to record number
-                    ' This block assigns rather than appends, so it is the one that starts each
-                    ' line fresh. Every block after it only appends with &=.
+                    ' Each entry's line starts empty, whichever boxes are checked.
+                    sLabelTexts = Nothing : sLineTexts = Nothing : sLabelHTML = Nothing : sLineHTML = Nothing : sLabelTextsCSV = Nothing : sLineTextsCSV = Nothing
                     If chkIPAddress.Checked = True Then
                         sLabelTexts = "IP Address".PadRight(15)                                          'Text Field, padright pads out entry with blank spaces.
                         sLineTexts = sCurrentIPAddress.PadRight(15)                                      'Add text
@@ -387,7 +390,7 @@ Public Class frmIPPhonePing
                     ' Each entry overwrites all four slots. When one address yields several device
                     ' entries, only the last reaches the HTML and CSV text, while the list box
                     ' still gets every line.
-                    sTotalText(0) = "<TR>" & sLineHTML & "</td>"
+                    sTotalText(0) = "<TR>" & sLineHTML & "</TR>"
                     sTotalText(1) = sLineTextsCSV                                                        'CSV string
                     sTotalText(2) = sLabelHTML
                     sTotalText(3) = sLabelTextsCSV
@@ -433,8 +436,8 @@ Public Class frmIPPhonePing
     End Function
 
     ''' <summary>
-    ''' The PingHosts loop reads bStop once per address, and getInfo reads it at its end. It is
-    ''' cleared again only when Start is clicked.
+    ''' The PingHosts loop reads bStop once per address, and getInfo after each address it reads
+    ''' and at its end. It is cleared again only when Start is clicked.
     ''' </summary>
     Public Sub btnStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStop.Click
         'FUNCTION:      CALLED FROM:    CALLS:                  OPERATION:
@@ -570,7 +573,7 @@ Public Class frmIPPhonePing
                 g_iCounter += 1
             Loop
         Catch ex As Exception
-            MessageBox.Show(ex.Message & vbNewLine & ex.InnerException.ToString, "Button3_Click")
+            MessageBox.Show(ex.Message & vbNewLine & ex.InnerException?.ToString, "Button3_Click")
         End Try
     End Sub
     ''' <summary>

@@ -86,7 +86,7 @@ Public Class ScanTests
             Assert.DoesNotContain("MAC Address", sLines(0))
             Assert.Equal("4003         fch1234a004  cp-7960g  access-sw2  127.0.9.2     fastethernet0/710", sLines(1).TrimEnd())
             Assert.Contains("<td><B>Phone DN</B></td><td><B>Serial No</B></td><td><B>Model No</B></td><td><B>Switch Name</B></td><td><B>Switch IP</B></td><td><B>Switch Port</B></td><td><B>Switch Port Speed</B></td>" &
-                            "<TR><td>4003</td><td>fch1234a004</td><td>cp-7960g</td><td>access-sw2</td><td>127.0.9.2</td><td>fastethernet0/7</td><td>10</td></td>", m_Program.Form.sPageText)
+                            "<TR><td>4003</td><td>fch1234a004</td><td>cp-7960g</td><td>access-sw2</td><td>127.0.9.2</td><td>fastethernet0/7</td><td>10</td></TR>", m_Program.Form.sPageText)
             Assert.StartsWith("Phone DN,Serial No,Model No,Switch Name,Switch IP,Switch Port,Switch Port Speed," & vbNewLine &
                               "4003,fch1234a004,cp-7960g,access-sw2,127.0.9.2,fastethernet0/7,10,", m_Program.Form.sCSVText)
         Finally
