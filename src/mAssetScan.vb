@@ -150,20 +150,11 @@ Module mAssetScan
             ' name, &HFF for the serial, each in the 13-byte text field from its sixth byte. Zero
             ' bytes are dropped.
             For d = 54 To 108 Step 18
-                If sMonitorList(d) = 0 And sMonitorList(d + 1) = 0 And sMonitorList(d + 3) = &HFC Then
+                If sMonitorList(d) = 0 And sMonitorList(d + 1) = 0 Then
                     For a = d + 5 To d + 17
                         b = sMonitorList(a)
-                        If b <> 0 Then
-                            sMonitorModel = sMonitorModel & Chr(b)
-                        End If
-                    Next
-                End If
-                If sMonitorList(d) = 0 And sMonitorList(d + 1) = 0 And sMonitorList(d + 3) = &HFF Then
-                    For a = d + 5 To d + 17
-                        b = sMonitorList(a)
-                        If b <> 0 Then
-                            sMonitorSerial = sMonitorSerial & Chr(b)
-                        End If
+                        If b <> 0 And sMonitorList(d + 3) = &HFC Then sMonitorModel = sMonitorModel & Chr(b)
+                        If b <> 0 And sMonitorList(d + 3) = &HFF Then sMonitorSerial = sMonitorSerial & Chr(b)
                     Next
                 End If
             Next

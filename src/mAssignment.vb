@@ -64,7 +64,7 @@ Module mAssignment
 
 
                 ' Moves past this record's end tag so the next pass searches the following record.
-                lNextIndex = sXMLText.IndexOf(sEndTag, lNextIndex + 1)
+                lNextIndex = lRecordEnd
                 ' A last record without its end tag ends the scan.
                 If lNextIndex = -1 Then Exit While
                 lNextIndex = lNextIndex + 1
@@ -122,7 +122,7 @@ Module mAssignment
                 lItemIndex = lItemIndex + 1
 
 
-                lNextIndex = sXMLText.IndexOf(sEndTag, lNextIndex + 1)
+                lNextIndex = lRecordEnd
                 ' A last record without its end tag ends the scan.
                 If lNextIndex = -1 Then Exit While
                 lNextIndex = lNextIndex + 1
