@@ -14,7 +14,7 @@ Module mAssignment
         ' Entries omit "<" so the same entry builds both the open and the close tag. Each must
         ' match a Case below.
         Dim sTagList() As String = New String() {"macaddress>", "hostname>", "phonedn>", "apploadid>", "bootloadid>", "serialnumber>", "modelnumber>"}
-        Dim lNextIndex, lEndIndex, lStartIndex, lTextLength, lItemIndex, x, lRecordEnd As Integer
+        Dim lNextIndex, lEndIndex, lStartIndex, lTextLength, lItemIndex, lRecordEnd As Integer
         Dim sTag, sEndFullTag, sStartFullTag, sText As String
         Dim sAssignmentList As New ArrayList
         ' A structure is a value type, so each Insert stores a boxed copy and reuse across records
@@ -23,12 +23,11 @@ Module mAssignment
 
         Try
             While Not sXMLText.IndexOf(sStartTag, lNextIndex) = -1
-                x = 0
                 lRecordEnd = sXMLText.IndexOf(sEndTag, lNextIndex + 1)
 
                 For Each sTag In sTagList
-                    sStartFullTag = "<" & sTagList(x)
-                    sEndFullTag = "</" & sTagList(x)
+                    sStartFullTag = "<" & sTag
+                    sEndFullTag = "</" & sTag
                     ' A tag missing from the rest of the text gives -1, which makes the next
                     ' IndexOf throw.
                     lStartIndex = sXMLText.IndexOf(sStartFullTag, lNextIndex)
@@ -54,8 +53,6 @@ Module mAssignment
                             sXMLReturn.sErrorMessage = sStartFullTag & " Is not a valid Tag. Please check your XML File and try again"
                             Exit For
                     End Select
-
-                    x = x + 1
 
                 Next
 
@@ -84,19 +81,18 @@ Module mAssignment
 
         ' The trailing ">" keeps "<port>" from matching "<portspeed>".
         Dim sTagList() As String = New String() {"deviceid>", "ipaddress>", "port>", "portspeed>"}
-        Dim lNextIndex, lEndIndex, lStartIndex, lTextLength, lItemIndex, x, lRecordEnd As Integer
+        Dim lNextIndex, lEndIndex, lStartIndex, lTextLength, lItemIndex, lRecordEnd As Integer
         Dim sTag, sEndFullTag, sStartFullTag, sText As String
         Dim sAssignmentList As New ArrayList
         Dim sXMLReturn As New structXMLPorts
 
         Try
             While Not sXMLText.IndexOf(sStartTag, lNextIndex) = -1
-                x = 0
                 lRecordEnd = sXMLText.IndexOf(sEndTag, lNextIndex + 1)
 
                 For Each sTag In sTagList
-                    sStartFullTag = "<" & sTagList(x)
-                    sEndFullTag = "</" & sTagList(x)
+                    sStartFullTag = "<" & sTag
+                    sEndFullTag = "</" & sTag
                     lStartIndex = sXMLText.IndexOf(sStartFullTag, lNextIndex)
                     lEndIndex = sXMLText.IndexOf(sEndFullTag, lStartIndex)
                     lTextLength = (lEndIndex - lStartIndex) - sStartFullTag.Length
@@ -113,8 +109,6 @@ Module mAssignment
                             sXMLReturn.sErrorMessage = sStartFullTag & " Is not a valid Tag. Please check your XML File and try again"
                             Exit For
                     End Select
-
-                    x = x + 1
 
                 Next
 
@@ -164,7 +158,6 @@ Module mAssignment
     Public Function g_sGetXMLFile(ByVal sFileLocation As String) As String
 
         Dim FileContents As Byte()
-        Dim sText As String
         Try
             Dim webClient As New System.Net.WebClient()
 
@@ -176,8 +169,7 @@ Module mAssignment
             ' Do lowercase and store content.
             contentText = contentText.ToLower()
 
-            sText = contentText
-            Return sText
+            Return contentText
         Catch ex As Exception
 
         End Try
@@ -234,7 +226,7 @@ Module mAssignment
         Dim sLines() As String = Split(Replace(GetFileContents(sHistoryFile) & "", vbCr, ""), vbLf)
         Dim iCounter As Integer
 
-        For iCounter = 0 To 5
+        For iCounter = 0 To UBound(sHistory)
             If iCounter <= UBound(sLines) Then sHistory(iCounter) = sLines(iCounter) Else sHistory(iCounter) = ""
         Next iCounter
         Return sHistory
