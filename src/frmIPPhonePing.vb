@@ -146,7 +146,7 @@ Public Class frmIPPhonePing
         'getInfo                    btnGetXML_Click(),g_PingASync.getValidIPs   Confirms IP address web page is responsive. " & sCurrentIPAddress & " Not Responding.
         'getInfo                    btnGetXML_Click(),g_PingASync.getValidIPs   IP Phone at " & sCurrentIPAddress & " has no Startup Page 1 detected.
         'getInfo                    btnGetXML_Click(),g_PingASync.getValidIPs   Adds List of IP phone addresses to list box/lstFixedAssets.
-        Dim sPingSucceed As Boolean = False                                                                 'Boolen, used when web page not responding
+        Dim bPingSucceed As Boolean = False                                                                 'Boolean, used when web page not responding
         Dim sBuild As String
         Dim i As Integer
         Dim sFormattedString As String              'addition 5/6/2010
@@ -167,7 +167,7 @@ Public Class frmIPPhonePing
         'Loop through the array of returned IP addresses which currently have the web page URL available
         For i = 0 To asReturn.Count - 1
 
-            If sPingSucceed = False Then                                                                'If the web page is asleep or disconnected.
+            If bPingSucceed = False Then                                                                'If the web page is asleep or disconnected.
                 'First try to refine the search by getting the XML Files for a particular IP address
                 sCDPURL = "http://" & asReturn(i) & "/DeviceInformationX"                               'URL For XML File containing device information such as MAC address etc.
                 sSwitchportURL = "http://" & asReturn(i) & "/PortInformationX"                          'Url For XML File containing CDP Switch information such as which device/port phone is connected to.
@@ -595,7 +595,7 @@ Public Class frmIPPhonePing
         'FUNCTION:              CALLED FROM:        CALLS:      OPERATION:
         'frmIPPhonePing_Load    Called from form1   ReadFile    This function opens the file 'IPAddresses.txt' populates the search history.
 
-        sPreviousSearches = CType(ReadFile(), String())                                 'Reads previous search history from file.
+        sPreviousSearches = ReadFile()                                                  'Reads previous search history from file.
         ' ReadFile must return at least six entries, indices 0 to 5. getPinger sets these labels
         ' again after each new range, so a radio button fills in the range its label shows.
         lbl1.Text = sPreviousSearches(0) & "  -->  " & sPreviousSearches(1)             'Add range to radio button.
