@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 9 and 10: the Help menu's two windows.
+''' The Help menu's two windows.
 ''' </summary>
 Public Class HelpTests
     ReadOnly m_Program As New ProgramRun()

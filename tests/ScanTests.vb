@@ -1,6 +1,7 @@
 ''' <summary>
-''' Jobs 2 to 6 through the main window, with the stand-in phones of stubs/ on 127.0.0.2 to
-''' 127.0.0.4 (127.0.0.1 and 127.0.0.5 reply to a ping but have no phone).
+''' Scanning, columns, bad ranges, Cancel and Save through the main window, with the stand-in
+''' phones of stubs/ on 127.0.0.2 to 127.0.0.4 (127.0.0.1 and 127.0.0.5 reply to a ping but have
+''' no phone).
 ''' </summary>
 Public Class ScanTests
     ReadOnly m_Program As New ProgramRun()

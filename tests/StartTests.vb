@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 1 (start) with the search history that Load reads, and jobs 7 and 8 that use it.
+''' The start with the search history that Load reads, and the previous-search buttons and Exit that use it.
 ''' </summary>
 Public Class StartTests
     Const HISTORY As String = "127.0.10.1" & vbCrLf & "127.0.10.9" & vbCrLf & "127.0.11.1" & vbCrLf & "127.0.11.9" & vbCrLf & "127.0.12.1" & vbCrLf & "127.0.12.9"
