@@ -107,16 +107,16 @@ Public Class frmIPPhonePing
         sB4 = txt8th.Text                                                                                       'Assigns textbox data into variable
 
         ' On a single-line If, every colon-separated statement after Else belongs to the Else
-        ' branch, so a box holding 0 to 255 never touches bValidRange. Boxes turned red here go back to
-        ' white only at the end of getInfo.
-        If IsNumeric(sA1) = True AndAlso CInt(sA1) >= 0 AndAlso CInt(sA1) <= 255 Then iA1 = CInt(sA1) Else txt1st.BackColor = Color.Red : bValidRange = False   'IsNumeric checks the text provided is able to be converted to a number.
-        If IsNumeric(sA2) = True AndAlso CInt(sA2) >= 0 AndAlso CInt(sA2) <= 255 Then iA2 = CInt(sA2) Else txt2nd.BackColor = Color.Red : bValidRange = False   'CInt Converts to required data type, stores data in variable.
-        If IsNumeric(sA3) = True AndAlso CInt(sA3) >= 0 AndAlso CInt(sA3) <= 255 Then iA3 = CInt(sA3) Else txt3rd.BackColor = Color.Red : bValidRange = False   'If Text is not a number from 0 to 255, colours the text box red, and sets bValidRange to false.
-        If IsNumeric(sA4) = True AndAlso CInt(sA4) >= 0 AndAlso CInt(sA4) <= 255 Then iA4 = CInt(sA4) Else txt4th.BackColor = Color.Red : bValidRange = False   ' As bValidRange = False the range entered is wrong and can not be used.
-        If IsNumeric(sB1) = True AndAlso CInt(sB1) >= 0 AndAlso CInt(sB1) <= 255 Then iB1 = CInt(sB1) Else txt5th.BackColor = Color.Red : bValidRange = False
-        If IsNumeric(sB2) = True AndAlso CInt(sB2) >= 0 AndAlso CInt(sB2) <= 255 Then iB2 = CInt(sB2) Else txt6th.BackColor = Color.Red : bValidRange = False
-        If IsNumeric(sB3) = True AndAlso CInt(sB3) >= 0 AndAlso CInt(sB3) <= 255 Then iB3 = CInt(sB3) Else txt7th.BackColor = Color.Red : bValidRange = False
-        If IsNumeric(sB4) = True AndAlso CInt(sB4) >= 0 AndAlso CInt(sB4) <= 255 Then iB4 = CInt(sB4) Else txt8th.BackColor = Color.Red : bValidRange = False
+        ' branch, so a box holding 0 to 255 never touches bValidRange. Boxes turned red here go
+        ' back to white only at the end of getInfo.
+        If IsOctet(sA1) = True Then iA1 = CInt(sA1) Else txt1st.BackColor = Color.Red : bValidRange = False   'IsOctet checks the text is a number from 0 to 255.
+        If IsOctet(sA2) = True Then iA2 = CInt(sA2) Else txt2nd.BackColor = Color.Red : bValidRange = False   'CInt Converts to required data type, stores data in variable.
+        If IsOctet(sA3) = True Then iA3 = CInt(sA3) Else txt3rd.BackColor = Color.Red : bValidRange = False   'If Text is not a number from 0 to 255, colours the text box red, and sets bValidRange to false.
+        If IsOctet(sA4) = True Then iA4 = CInt(sA4) Else txt4th.BackColor = Color.Red : bValidRange = False   ' As bValidRange = False the range entered is wrong and can not be used.
+        If IsOctet(sB1) = True Then iB1 = CInt(sB1) Else txt5th.BackColor = Color.Red : bValidRange = False
+        If IsOctet(sB2) = True Then iB2 = CInt(sB2) Else txt6th.BackColor = Color.Red : bValidRange = False
+        If IsOctet(sB3) = True Then iB3 = CInt(sB3) Else txt7th.BackColor = Color.Red : bValidRange = False
+        If IsOctet(sB4) = True Then iB4 = CInt(sB4) Else txt8th.BackColor = Color.Red : bValidRange = False
 
         If bValidRange = False Then
             'The range entered is invalid, inform the user.
@@ -140,6 +140,12 @@ Public Class frmIPPhonePing
             lbl3.Text = sPreviousSearches(4) & "  -->  " & sPreviousSearches(5)
         End If
     End Sub
+
+    Private Function IsOctet(ByVal sOctet As String) As Boolean
+        'FUNCTION:      CALLED FROM:    CALLS:              OPERATION:
+        'IsOctet        getPinger                           True if the text is a number from 0 to 255
+        Return IsNumeric(sOctet) AndAlso CInt(sOctet) >= 0 AndAlso CInt(sOctet) <= 255
+    End Function
 
     Public Sub getInfo()
         'FUNCTION:      CALLED FROM:                            CALLS:              OPERATION:
